@@ -1,0 +1,98 @@
+Imports System.IO
+Imports System.Drawing
+
+Public Class Form1
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim FILE_NAME As String = "homuntalk.ini"
+
+        Dim reader As StreamReader
+        ' Shift_JIS decoding is what lets the names above match.
+        Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
+
+        reader = New StreamReader(FILE_NAME, enc)
+
+        ' Lines are read in pairs: a companion name or image file, then a background file under
+        ' img\. Each pair overwrites the images, so the last pair wins.
+        While Not reader.EndOfStream
+            Dim lin As String = reader.ReadLine()
+            Dim mti As String = reader.ReadLine()
+
+            Dim bg As Image = Bitmap.FromFile("img\" & mti)
+
+            If lin = "バニルミルト" Then
+                Dim im As Image = Bitmap.FromFile("img\vanilmirth.gif")
+                PictureBox1.Image = im
+                PictureBox1.BackgroundImage = bg
+
+            ElseIf lin = "フィーリル" Then
+                Dim im As Image = Bitmap.FromFile("img\filir.gif")
+                PictureBox1.Image = im
+                PictureBox1.BackgroundImage = bg
+
+            ElseIf lin = "アミストル" Then
+                Dim im As Image = Bitmap.FromFile("img\amistr.gif")
+                PictureBox1.Image = im
+                PictureBox1.BackgroundImage = bg
+
+            ElseIf lin = "リーフ" Then
+                Dim im As Image = Bitmap.FromFile("img\lif.gif")
+                PictureBox1.Image = im
+                PictureBox1.BackgroundImage = bg
+
+            Else
+                Dim im As Image = Bitmap.FromFile("img\" & lin)
+                PictureBox1.Image = im
+                PictureBox1.BackgroundImage = bg
+
+            End If
+
+        End While
+
+        reader.Close()
+
+    End Sub
+
+    ''' <summary>
+    ''' Runs every 500 ms and replaces the whole text each time.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Dim FILE_NAME As String = "message.txt"
+
+        Dim def As DateTime
+
+        Dim time As DateTime = FileDateTime(FILE_NAME)
+
+        Dim reader As StreamReader
+        Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
+
+        Dim moji As String
+
+        ' Read errors are ignored; the next tick retries.
+        Try
+            reader = New StreamReader(FILE_NAME, enc)
+
+            If time = def Then
+                Exit Sub
+            End If
+
+            ' ReadToEnd consumes the stream, so this body runs at most once.
+            While Not reader.EndOfStream
+                moji = reader.ReadToEnd()
+                TextBox1.Text = moji
+                TextBox1.SelectionStart = TextBox1.Text.Length
+                TextBox1.Focus()
+                TextBox1.ScrollToCaret()
+
+            End While
+
+            reader.Close()
+
+        Catch ex As Exception
+
+        End Try
+
+        def = FileDateTime(FILE_NAME)
+
+    End Sub
+End Class
