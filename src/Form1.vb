@@ -18,30 +18,30 @@ Public Class Form1
             Dim lin As String = reader.ReadLine()
             Dim mti As String = reader.ReadLine()
 
-            Dim bg As Image = Bitmap.FromFile("img\" & mti)
+            Dim bg As Image = Bitmap.FromFile("img/" & mti)
 
             If lin = "バニルミルト" Then
-                Dim im As Image = Bitmap.FromFile("img\vanilmirth.gif")
+                Dim im As Image = Bitmap.FromFile("img/vanilmirth.gif")
                 PictureBox1.Image = im
                 PictureBox1.BackgroundImage = bg
 
             ElseIf lin = "フィーリル" Then
-                Dim im As Image = Bitmap.FromFile("img\filir.gif")
+                Dim im As Image = Bitmap.FromFile("img/filir.gif")
                 PictureBox1.Image = im
                 PictureBox1.BackgroundImage = bg
 
             ElseIf lin = "アミストル" Then
-                Dim im As Image = Bitmap.FromFile("img\amistr.gif")
+                Dim im As Image = Bitmap.FromFile("img/amistr.gif")
                 PictureBox1.Image = im
                 PictureBox1.BackgroundImage = bg
 
             ElseIf lin = "リーフ" Then
-                Dim im As Image = Bitmap.FromFile("img\lif.gif")
+                Dim im As Image = Bitmap.FromFile("img/lif.gif")
                 PictureBox1.Image = im
                 PictureBox1.BackgroundImage = bg
 
             Else
-                Dim im As Image = Bitmap.FromFile("img\" & lin)
+                Dim im As Image = Bitmap.FromFile("img/" & lin)
                 PictureBox1.Image = im
                 PictureBox1.BackgroundImage = bg
 
