@@ -38,6 +38,15 @@ Public Class Form1Tests
         End While
     End Sub
 
+    ' Shows Form1 in the working folder and checks the widths of its picture and background.
+    Private Shared Sub AssertShows(picture As Integer, background As Integer)
+        Using f As New Form1
+            f.Show()
+            Assert.Equal(picture, f.PictureBox1.Image.Width)
+            Assert.Equal(background, f.PictureBox1.BackgroundImage.Width)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ProgramFormOpensWithItsResourcesAndShippedFiles()
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
@@ -57,22 +66,14 @@ Public Class Form1Tests
     <InlineData("リーフ", "lif.gif")>
     Public Sub CompanionNameShowsItsGifOverTheBackground(name As String, gif As String)
         MakeFolder(name & vbCrLf & "bg.png", gif, 11, "bg.png", 12)
-        Using f As New Form1
-            f.Show()
-            Assert.Equal(11, f.PictureBox1.Image.Width)
-            Assert.Equal(12, f.PictureBox1.BackgroundImage.Width)
-        End Using
+        AssertShows(11, 12)
     End Sub
 
     <Fact>
     Public Sub LastPairWinsAndAnImageFileNameLoadsFromImg()
         MakeFolder("リーフ" & vbCrLf & "bg1.png" & vbCrLf & "mine.png" & vbCrLf & "bg2.png",
                    "lif.gif", 11, "bg1.png", 12, "mine.png", 13, "bg2.png", 14)
-        Using f As New Form1
-            f.Show()
-            Assert.Equal(13, f.PictureBox1.Image.Width)
-            Assert.Equal(14, f.PictureBox1.BackgroundImage.Width)
-        End Using
+        AssertShows(13, 14)
     End Sub
 
     <Fact>
