@@ -12,44 +12,47 @@ Public Class Form1
 
         reader = New StreamReader(FILE_NAME, enc)
 
-        ' Lines are read in pairs: a companion name or image file, then a background file under
-        ' img\. Each pair overwrites the images, so the last pair wins.
-        While Not reader.EndOfStream
-            Dim lin As String = reader.ReadLine()
-            Dim mti As String = reader.ReadLine()
+        Try
+            ' Lines are read in pairs: a companion name or image file, then a background file under
+            ' img\. Each pair overwrites the images, so the last pair wins.
+            While Not reader.EndOfStream
+                Dim lin As String = reader.ReadLine()
+                Dim mti As String = reader.ReadLine()
 
-            Dim bg As Image = Bitmap.FromFile("img/" & mti)
+                Dim bg As Image = Bitmap.FromFile("img/" & mti)
 
-            If lin = "バニルミルト" Then
-                Dim im As Image = Bitmap.FromFile("img/vanilmirth.gif")
-                PictureBox1.Image = im
-                PictureBox1.BackgroundImage = bg
+                If lin = "バニルミルト" Then
+                    Dim im As Image = Bitmap.FromFile("img/vanilmirth.gif")
+                    PictureBox1.Image = im
+                    PictureBox1.BackgroundImage = bg
 
-            ElseIf lin = "フィーリル" Then
-                Dim im As Image = Bitmap.FromFile("img/filir.gif")
-                PictureBox1.Image = im
-                PictureBox1.BackgroundImage = bg
+                ElseIf lin = "フィーリル" Then
+                    Dim im As Image = Bitmap.FromFile("img/filir.gif")
+                    PictureBox1.Image = im
+                    PictureBox1.BackgroundImage = bg
 
-            ElseIf lin = "アミストル" Then
-                Dim im As Image = Bitmap.FromFile("img/amistr.gif")
-                PictureBox1.Image = im
-                PictureBox1.BackgroundImage = bg
+                ElseIf lin = "アミストル" Then
+                    Dim im As Image = Bitmap.FromFile("img/amistr.gif")
+                    PictureBox1.Image = im
+                    PictureBox1.BackgroundImage = bg
 
-            ElseIf lin = "リーフ" Then
-                Dim im As Image = Bitmap.FromFile("img/lif.gif")
-                PictureBox1.Image = im
-                PictureBox1.BackgroundImage = bg
+                ElseIf lin = "リーフ" Then
+                    Dim im As Image = Bitmap.FromFile("img/lif.gif")
+                    PictureBox1.Image = im
+                    PictureBox1.BackgroundImage = bg
 
-            Else
-                Dim im As Image = Bitmap.FromFile("img/" & lin)
-                PictureBox1.Image = im
-                PictureBox1.BackgroundImage = bg
+                Else
+                    Dim im As Image = Bitmap.FromFile("img/" & lin)
+                    PictureBox1.Image = im
+                    PictureBox1.BackgroundImage = bg
 
-            End If
+                End If
 
-        End While
+            End While
 
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
 
     End Sub
 
