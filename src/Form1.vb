@@ -57,14 +57,12 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Runs every 500 ms and replaces the whole text each time.
+    ''' Runs every 500 ms and replaces the whole text when message.txt has changed.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim FILE_NAME As String = "message.txt"
 
-        Dim def As DateTime
-
-        Dim time As DateTime = FileDateTime(FILE_NAME)
+        Static def As DateTime
 
         Dim reader As StreamReader
         Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
@@ -73,9 +71,11 @@ Public Class Form1
 
         ' Read errors are ignored; the next tick retries.
         Try
+            Dim time As DateTime = FileDateTime(FILE_NAME)
             reader = New StreamReader(FILE_NAME, enc)
 
             If time = def Then
+                reader.Close()
                 Exit Sub
             End If
 
@@ -91,11 +91,11 @@ Public Class Form1
 
             reader.Close()
 
+            def = time
+
         Catch ex As Exception
 
         End Try
-
-        def = FileDateTime(FILE_NAME)
 
     End Sub
 End Class

@@ -77,13 +77,14 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub TimerShowsTheWholeMessageAndKeepsItWhenTheFileIsEmptied()
+    Public Sub TimerWaitsForMessageFileThenShowsTheWholeMessageAndKeepsItWhenTheFileIsEmptied()
         MakeFolder("リーフ" & vbCrLf & "bg.png", "lif.gif", 11, "bg.png", 12)
         Dim message = "こんにちは" & vbCrLf & "ご主人様"
-        File.WriteAllText("message.txt", message, sjis)
         Using f As New Form1
             f.Show()
             Dim box = f.TextBox1
+            Pump(1000)
+            File.WriteAllText("message.txt", message, sjis)
             Pump(1500)
             Assert.Equal(message, box.Text)
             Assert.Equal(message.Length, box.SelectionStart)
