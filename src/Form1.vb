@@ -72,12 +72,12 @@ Public Class Form1
         ' Read errors are ignored; the next tick retries.
         Try
             Dim time As DateTime = FileDateTime(FILE_NAME)
-            reader = New StreamReader(FILE_NAME, enc)
 
             If time = def Then
-                reader.Close()
                 Exit Sub
             End If
+
+            reader = New StreamReader(FILE_NAME, enc)
 
             ' ReadToEnd consumes the stream, so this body runs at most once.
             While Not reader.EndOfStream
