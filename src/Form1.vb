@@ -16,33 +16,33 @@ Public Class Form1
             ' Lines are read in pairs: a companion name or image file, then a background file under
             ' img\. Each pair overwrites the images, so the last pair wins.
             While Not reader.EndOfStream
-                Dim lin As String = reader.ReadLine()
-                Dim mti As String = reader.ReadLine()
+                Dim imageName As String = reader.ReadLine()
+                Dim bgName As String = reader.ReadLine()
 
-                Dim bg As Image = Bitmap.FromFile("img/" & mti)
+                Dim bg As Image = Bitmap.FromFile("img/" & bgName)
 
-                If lin = "バニルミルト" Then
+                If imageName = "バニルミルト" Then
                     Dim im As Image = Bitmap.FromFile("img/vanilmirth.gif")
                     PictureBox1.Image = im
                     PictureBox1.BackgroundImage = bg
 
-                ElseIf lin = "フィーリル" Then
+                ElseIf imageName = "フィーリル" Then
                     Dim im As Image = Bitmap.FromFile("img/filir.gif")
                     PictureBox1.Image = im
                     PictureBox1.BackgroundImage = bg
 
-                ElseIf lin = "アミストル" Then
+                ElseIf imageName = "アミストル" Then
                     Dim im As Image = Bitmap.FromFile("img/amistr.gif")
                     PictureBox1.Image = im
                     PictureBox1.BackgroundImage = bg
 
-                ElseIf lin = "リーフ" Then
+                ElseIf imageName = "リーフ" Then
                     Dim im As Image = Bitmap.FromFile("img/lif.gif")
                     PictureBox1.Image = im
                     PictureBox1.BackgroundImage = bg
 
                 Else
-                    Dim im As Image = Bitmap.FromFile("img/" & lin)
+                    Dim im As Image = Bitmap.FromFile("img/" & imageName)
                     PictureBox1.Image = im
                     PictureBox1.BackgroundImage = bg
 
