@@ -62,7 +62,7 @@ Public Class Form1
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim FILE_NAME As String = "message.txt"
 
-        Static def As DateTime
+        Static lastTime As DateTime
 
         Dim reader As StreamReader
         Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
@@ -73,7 +73,7 @@ Public Class Form1
         Try
             Dim time As DateTime = FileDateTime(FILE_NAME)
 
-            If time = def Then
+            If time = lastTime Then
                 Exit Sub
             End If
 
@@ -91,7 +91,7 @@ Public Class Form1
 
             reader.Close()
 
-            def = time
+            lastTime = time
 
         Catch ex As Exception
 
