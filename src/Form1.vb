@@ -22,28 +22,23 @@ Public Class Form1
                 Dim bg As Image = Bitmap.FromFile("img/" & bgName)
 
                 If imageName = "バニルミルト" Then
-                    Dim im As Image = Bitmap.FromFile("img/vanilmirth.gif")
-                    PictureBox1.Image = im
+                    PictureBox1.Image = Bitmap.FromFile("img/vanilmirth.gif")
                     PictureBox1.BackgroundImage = bg
 
                 ElseIf imageName = "フィーリル" Then
-                    Dim im As Image = Bitmap.FromFile("img/filir.gif")
-                    PictureBox1.Image = im
+                    PictureBox1.Image = Bitmap.FromFile("img/filir.gif")
                     PictureBox1.BackgroundImage = bg
 
                 ElseIf imageName = "アミストル" Then
-                    Dim im As Image = Bitmap.FromFile("img/amistr.gif")
-                    PictureBox1.Image = im
+                    PictureBox1.Image = Bitmap.FromFile("img/amistr.gif")
                     PictureBox1.BackgroundImage = bg
 
                 ElseIf imageName = "リーフ" Then
-                    Dim im As Image = Bitmap.FromFile("img/lif.gif")
-                    PictureBox1.Image = im
+                    PictureBox1.Image = Bitmap.FromFile("img/lif.gif")
                     PictureBox1.BackgroundImage = bg
 
                 Else
-                    Dim im As Image = Bitmap.FromFile("img/" & imageName)
-                    PictureBox1.Image = im
+                    PictureBox1.Image = Bitmap.FromFile("img/" & imageName)
                     PictureBox1.BackgroundImage = bg
 
                 End If
