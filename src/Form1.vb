@@ -62,8 +62,6 @@ Public Class Form1
         Dim reader As StreamReader
         Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
 
-        Dim moji As String
-
         ' Read errors are ignored; the next tick retries.
         Try
             Dim time As DateTime = FileDateTime(FILE_NAME)
@@ -76,8 +74,7 @@ Public Class Form1
 
             ' ReadToEnd consumes the stream, so this body runs at most once.
             While Not reader.EndOfStream
-                moji = reader.ReadToEnd()
-                TextBox1.Text = moji
+                TextBox1.Text = reader.ReadToEnd()
                 TextBox1.SelectionStart = TextBox1.Text.Length
                 TextBox1.Focus()
                 TextBox1.ScrollToCaret()
