@@ -7,7 +7,7 @@ Public Class Form1
         Dim FILE_NAME As String = "homuntalk.ini"
 
         Dim reader As StreamReader
-        ' Shift_JIS decoding is what lets the names above match.
+        ' Shift_JIS decoding is what lets the names below match.
         Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
 
         reader = New StreamReader(FILE_NAME, enc)
